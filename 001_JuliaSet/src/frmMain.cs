@@ -13,6 +13,11 @@ namespace JuliaSet {
         private const string cbxItem_PalettePurpleBlack = "Purple-Black";
         private const string cbxItem_PaletteGreenYellow = "Green-Yellow";
 
+        [STAThread]
+        static void Main() {
+            Application.Run(new frmMain());
+        }
+
         public frmMain() {
             InitializeComponent();
             this.tbxStartX.Text = Convert.ToString(-0.1003);
