@@ -30,6 +30,12 @@ namespace Coverage
 		/// </summary>
 		private System.ComponentModel.Container components;
 
+		[STAThread]
+		static void Main()
+		{
+			Application.Run(new Form1());
+		} // end of method private Main
+
 		public Form1()
 		{
 			//
