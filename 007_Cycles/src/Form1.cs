@@ -22,6 +22,16 @@ namespace Cycles
 		
 		//////////////////////////////////////////////////////////////
 		/// 
+		/// The main entry point for the application
+		/// 
+		[STAThread]
+		static void Main()
+		{
+			Application.Run(new Form1());
+		}
+		
+		//////////////////////////////////////////////////////////////
+		/// 
 		/// Form1 Constructor
 		/// 
 		public Form1()
