@@ -44,6 +44,12 @@ namespace MixedSample
 		private System.Windows.Forms.PictureBox pictureBox3;
 		private System.Windows.Forms.LinkLabel linkLabel1;
 
+		[STAThread]
+		static void Main() 
+		{
+			Application.Run(new frm_Main());
+		}
+
 		public frm_Main() 
 			: base()
 		{
@@ -127,6 +133,18 @@ namespace MixedSample
 			else 
 			{
 				this.ProfilingTest((int)this.numberUpDown.Value);
+			}
+		}
+
+		public void ProfilingTest(int param) 
+		{
+			// Each round pauses once and runs all three actions, so the time grows with param.
+			for (int i = 0; i < param; i++) 
+			{
+				Thread.Sleep(millisecondsTimeout);
+				this.DoActionA();
+				this.DoActionB();
+				this.DoActionC();
 			}
 		}
 
