@@ -47,6 +47,14 @@ Friend Module Main
                 table1.Add(o.GetHashCode(), o)
             Next i
         End Sub
+        Private Sub SimpleValues(ByVal itemCount As Integer)
+            Dim i As Integer
+
+            For i = 0 To itemCount - 1
+                ' The structure is stored in the array as it is, with no heap copy.
+                table2(i) = New StructureType(i)
+            Next i
+        End Sub
 
     End Class
 
