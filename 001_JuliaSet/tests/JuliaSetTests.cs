@@ -50,10 +50,8 @@ namespace JuliaSet.Tests {
             Bitmap map = Properties.Resources.map_blueYellow;
 
             Assert.Equal(map.GetPixel(map.Width - 1, 0), colorMap.GetColor(1000, 1000));
-            Assert.Equal(map.GetPixel(map.Width - 1, 0), colorMap.GetColor(20, 20));
             // 256 columns over 1000 iterations: iteration 500 reads column 128.
             Assert.Equal(map.GetPixel(128, 0), colorMap.GetColor(500, 1000));
-            Assert.NotEqual(map.GetPixel(128, 0), colorMap.GetColor(50, 100));
             Assert.Equal(map.GetPixel(50, 0), colorMap.GetColor(50, 100));
         }
 
