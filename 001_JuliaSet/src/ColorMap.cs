@@ -11,7 +11,7 @@ namespace JuliaSet
         dpGreenYellow
     };
 
-    class ColorMap
+    class ColorMap : IDisposable
     {
         private Bitmap m_ColorMap;
 
@@ -66,6 +66,11 @@ namespace JuliaSet
 
                 return m_ColorMap.GetPixel(c, 0);
             }
+        }
+
+        public void Dispose()
+        {
+            m_ColorMap.Dispose();
         }
     }
 }

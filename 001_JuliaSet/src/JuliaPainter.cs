@@ -55,6 +55,8 @@ namespace JuliaSet {
         /// queued input run mid-draw.
         /// </summary>
         public void DrawToInternalBitmap(ProgressBar pbProgress) {
+            if (m_ColorMap != null)
+                m_ColorMap.Dispose();
             m_ColorMap = new ColorMap(m_Settings.m_Palette);
             // A zero or negative size makes the Bitmap constructor throw before any division
             // below.
@@ -105,13 +107,13 @@ namespace JuliaSet {
 
         /// <summary>
         /// Returns the iteration count, from 0 to m_MaxIteration. z starts at the pixel and c is
-        /// the fixed constant. A pixel whose squared modulus already reaches 2.0 returns 0.
+        /// the fixed constant. A pixel whose squared modulus already reaches 4.0 returns 0.
         /// </summary>
         private int DoEvalComplex(double x, double y) {
             int i = 0;
             ComplexNumber z = new ComplexNumber(x, y);
             ComplexNumber c = new ComplexNumber(m_Settings.StartX, m_Settings.StartY);
-            while (i < m_Settings.m_MaxIteration && z.SqrMod < 2.0) {
+            while (i < m_Settings.m_MaxIteration && z.SqrMod < 4.0) {
                 i++;
                 z = z * z + c;
             }
@@ -127,7 +129,7 @@ namespace JuliaSet {
             double zx = x;
             double zy = y;
             int i = 0;
-            while (i < m_Settings.m_MaxIteration && ((zx * zx + zy * zy) < 2.0)) {
+            while (i < m_Settings.m_MaxIteration && ((zx * zx + zy * zy) < 4.0)) {
                 // Both squares are taken before zy changes, and zy is updated from the old zx.
                 // Reordering these lines would mix old and new values.
                 double ysqr = zy * zy;

@@ -45,6 +45,23 @@ namespace JuliaSet.Tests {
         }
 
         [Fact]
+        public void PointsThatStayWithinModulusTwoGetTheLimitColourInBothMethods() {
+            using (var form = new frmMain()) {
+                form.Show();
+                // With c = -1.5 the orbit of 0 passes -1.5 (squared modulus 2.25) and stays bounded.
+                Field<TextBox>(form, "tbxStartX").Text = "-1.5";
+                Field<TextBox>(form, "tbxStartY").Text = "0";
+                Field<TextBox>(form, "tbxLeft").Text = "0";
+                Field<TextBox>(form, "tbxTop").Text = "0";
+                Field<TextBox>(form, "tbxMaxIterations").Text = "60";
+                Bitmap map = Properties.Resources.map_blueYellow;
+
+                foreach (string method in new[] { "Complex (slower)", "Doubles (faster)" })
+                    Assert.Equal(map.GetPixel(map.Width - 1, 0), Draw(form, method, "Blue-Yellow").GetPixel(0, 0));
+            }
+        }
+
+        [Fact]
         public void GetColorGivesLimitPointsTheLastColourAndScalesOnlyNarrowMaps() {
             var colorMap = new ColorMap(DrawPalette.dpBlueYellow);
             Bitmap map = Properties.Resources.map_blueYellow;
