@@ -1,6 +1,6 @@
 using System;
 
-namespace References
+namespace References.Recursive
 {
 	/// <summary>
 	/// Represents a binary tree implemented using a reference.

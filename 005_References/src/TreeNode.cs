@@ -1,4 +1,4 @@
-namespace References
+namespace References.Recursive
 {
 	/// <summary>
 	/// Represents a node of the binary tree.
@@ -15,10 +15,10 @@ namespace References
 		public TreeNode(int Size, int Level)
 		{
 			int newValue = 0;
+			this.Level = Level;
 			// Children get one less Size; Size 0 or less makes a leaf.
 			if (--Size >= 0)
 			{
-				this.Level = Level;
 				// create node to left
 				LeftNode = new TreeNode(Size, Level + 1);
 

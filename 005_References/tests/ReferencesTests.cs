@@ -45,6 +45,15 @@ namespace References.Tests
         }
 
         [Fact]
+        public void RecursiveTreeLeavesKeepTheirLevel()
+        {
+            var leaf = new Recursive.BinaryTree(3).Root.LeftNode.LeftNode;
+
+            Assert.Null(leaf.LeftNode);
+            Assert.Equal(2, leaf.Level);
+        }
+
+        [Fact]
         public void ATreeOfLevelOneOrLessIsTheRootAlone()
         {
             foreach (var level in new[] { 1, 0 })
