@@ -474,6 +474,8 @@ namespace Coverage
 				HelpPath=regKey.GetValue("MivaLor8.chm").ToString();
 				System.Windows.Forms.Help.ShowHelp(this,HelpPath+"MivaLor8.chm","/Topics/Tutorials/Coverage/Coverage_Profiler_Tutorial.htm");
 			}
+			if (regKey != null)
+				regKey.Close();
 		} // end of method private linkLabel1_LinkClicked
 
 		// Call base implementation to ensure correct disposal.

@@ -297,6 +297,8 @@ namespace Cycles
                 // separator.
                 Help.ShowHelp(this, homeDir + "MivaLor8.chm", "Topics\\Tutorials\\Performance\\Performance_Profiler_Tutorial.htm");
             }
+            if (reg != null)
+                reg.Close();
         }
     }
 }
