@@ -62,7 +62,7 @@ namespace JuliaSet
                 // width 256, max 1000, iteration 500 gives column 128. Otherwise the iteration is
                 // used directly as the column.
                 if (m_ColorMap.Width < maxIterations)
-                    c = (int)(((double)iteration) / ((double)maxIterations) * m_ColorMap.Width); // stretch the color map over iterations
+                    c = (int)((double)iteration / maxIterations * m_ColorMap.Width); // stretch the color map over iterations
 
                 return m_ColorMap.GetPixel(c, 0);
             }
