@@ -11,8 +11,6 @@ namespace Coverage
 	/// </summary>
 	public class Form1 : System.Windows.Forms.Form
 	{
-#pragma warning disable 1591
-
 		private System.Windows.Forms.PictureBox pictureBox3;
 		private System.Windows.Forms.PictureBox pictureBox2;
 		private System.Windows.Forms.LinkLabel linkLabel1;
@@ -34,7 +32,7 @@ namespace Coverage
 		static void Main()
 		{
 			Application.Run(new Form1());
-		} // end of method private Main
+		}
 
 		public Form1()
 		{
@@ -53,24 +51,24 @@ namespace Coverage
 			// This skips disposal when no container was created.
 			if  (components != null) 
 			{
-				((System.IDisposable)components).Dispose();
-			} // end of if
-		} // end of method private DisposeComponents
+				components.Dispose();
+			}
+		}
 
 		private static void DoActionA()
 		{
 			System.Windows.Forms.MessageBox.Show("DoActionA procedure has been called","Coverage Sample");
-		} // end of method private DoActionA
+		}
 
 		private static void DoActionB()
 		{
 			System.Windows.Forms.MessageBox.Show("DoActionB procedure has been called","Coverage Sample");
-		} // end of method private DoActionB
+		}
 
 		private static void DoActionC()
 		{
 			System.Windows.Forms.MessageBox.Show("DoActionC procedure has been called","Coverage Sample");
-		} // end of method private DoActionC
+		}
 
 		private static void CoverageTest( int Param)
 
@@ -83,24 +81,21 @@ namespace Coverage
 			{
 				case 1:
 					
-					DoActionA
-					(); // member invocation
+					DoActionA();
 				    break;
 				
 				case 2:
 					
-					DoActionB
-					(); // member invocation
+					DoActionB();
 				    break;
 				
 				case 3:
 					
-					DoActionC
-					(); // member invocation
+					DoActionC();
 				    break;
 				}
 			
-		} // end of method private CoverageTest
+		}
 
 		/// <summary>
 		/// Required method for Designer support - do not modify
@@ -108,348 +103,179 @@ namespace Coverage
 		/// </summary>
 		private void InitializeComponent()
 		{
-			System.ComponentModel.ComponentResourceManager __resources;
-			System.Drawing.Size __size;
-			System.Drawing.SizeF __sizef;
-			System.Drawing.Point __point;
-			System.Drawing.Color __color;
-
-			__resources = new System.ComponentModel.ComponentResourceManager(typeof(Coverage.Form1));
-
+			System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(Coverage.Form1));
 			pictureBox3 = new System.Windows.Forms.PictureBox();
-
 			pictureBox2 = new System.Windows.Forms.PictureBox();
-
 			linkLabel1 = new System.Windows.Forms.LinkLabel();
-
 			label4 = new System.Windows.Forms.Label();
-
 			label3 = new System.Windows.Forms.Label();
-
 			label2 = new System.Windows.Forms.Label();
-
 			pictureBox1 = new System.Windows.Forms.PictureBox();
-
 			CloseButton = new System.Windows.Forms.Button();
-
 			ExecuteButton = new System.Windows.Forms.Button();
-
 			numberTextBox = new System.Windows.Forms.TextBox();
-
 			label1 = new System.Windows.Forms.Label();
-
 			((System.ComponentModel.ISupportInitialize)(pictureBox3)).BeginInit();
-
 			((System.ComponentModel.ISupportInitialize)(pictureBox2)).BeginInit();
-
 			((System.ComponentModel.ISupportInitialize)(pictureBox1)).BeginInit();
-
 			this.SuspendLayout();
-
 			//
 			// pictureBox3
 			//
-
-			__color = System.Drawing.SystemColors.Info;
-
-			pictureBox3.BackColor = __color;
-			pictureBox3.Image = ((System.Drawing.Image)(__resources.GetObject("pictureBox3.Image")));
-
-			__point = new System.Drawing.Point(6, 127);
-
-			pictureBox3.Location = __point;
-
+			pictureBox3.BackColor = System.Drawing.SystemColors.Info;
+			pictureBox3.Image = ((System.Drawing.Image)(resources.GetObject("pictureBox3.Image")));
+			pictureBox3.Location = new System.Drawing.Point(6, 127);
 			pictureBox3.Name = "pictureBox3";
-
-			__size = new System.Drawing.Size(32, 24);
-
-			pictureBox3.Size = __size;
-
+			pictureBox3.Size = new System.Drawing.Size(32, 24);
 			pictureBox3.TabIndex = 21;
 			pictureBox3.TabStop = false;
-
 			//
 			// pictureBox2
 			//
-
-			__color = System.Drawing.SystemColors.Info;
-
-			pictureBox2.BackColor = __color;
-			pictureBox2.Image = ((System.Drawing.Image)(__resources.GetObject("pictureBox2.Image")));
-
-			__point = new System.Drawing.Point(6, 7);
-
-			pictureBox2.Location = __point;
-
+			pictureBox2.BackColor = System.Drawing.SystemColors.Info;
+			pictureBox2.Image = ((System.Drawing.Image)(resources.GetObject("pictureBox2.Image")));
+			pictureBox2.Location = new System.Drawing.Point(6, 7);
 			pictureBox2.Name = "pictureBox2";
-
-			__size = new System.Drawing.Size(24, 24);
-
-			pictureBox2.Size = __size;
-
+			pictureBox2.Size = new System.Drawing.Size(24, 24);
 			pictureBox2.TabIndex = 20;
 			pictureBox2.TabStop = false;
-
 			//
 			// linkLabel1
 			//
-
-			__color = System.Drawing.SystemColors.Info;
-
-			linkLabel1.BackColor = __color;
-
-			__point = new System.Drawing.Point(38, 135);
-
-			linkLabel1.Location = __point;
-
+			linkLabel1.BackColor = System.Drawing.SystemColors.Info;
+			linkLabel1.Location = new System.Drawing.Point(38, 135);
 			linkLabel1.Name = "linkLabel1";
-
-			__size = new System.Drawing.Size(160, 16);
-
-			linkLabel1.Size = __size;
-
+			linkLabel1.Size = new System.Drawing.Size(160, 16);
 			linkLabel1.TabIndex = 19;
 			linkLabel1.TabStop = true;
 			linkLabel1.Text = "On-line help tutorial...";
 			linkLabel1.LinkClicked += new System.Windows.Forms.LinkLabelLinkClickedEventHandler(this.linkLabel1_LinkClicked);
-
 			//
 			// label4
 			//
-
-			__color = System.Drawing.SystemColors.Info;
-
-			label4.BackColor = __color;
-
-			__point = new System.Drawing.Point(38, 87);
-
-			label4.Location = __point;
-
+			label4.BackColor = System.Drawing.SystemColors.Info;
+			label4.Location = new System.Drawing.Point(38, 87);
 			label4.Name = "label4";
-
-			__size = new System.Drawing.Size(208, 40);
-
-			label4.Size = __size;
-
+			label4.Size = new System.Drawing.Size(208, 40);
 			label4.TabIndex = 18;
 			label4.Text = "• Create a Line Level area in the Setup panel and add all rotuines to it. Repeat the two previous steps.";
-
 			//
 			// label3
 			//
-
-			__color = System.Drawing.SystemColors.Info;
-
-			label3.BackColor = __color;
-
-			__point = new System.Drawing.Point(38, 39);
-
-			label3.Location = __point;
-
+			label3.BackColor = System.Drawing.SystemColors.Info;
+			label3.Location = new System.Drawing.Point(38, 39);
 			label3.Name = "label3";
-
-			__size = new System.Drawing.Size(208, 40);
-
-			label3.Size = __size;
-
+			label3.Size = new System.Drawing.Size(208, 40);
 			label3.TabIndex = 17;
 			label3.Text = "• Enter 1, 2 or 3 and press Execute. Then close the application. MivaLor will display profiling results.";
-
 			//
 			// label2
 			//
-
-			__color = System.Drawing.SystemColors.Info;
-
-			label2.BackColor = __color;
-
-			__point = new System.Drawing.Point(38, 7);
-
-			label2.Location = __point;
-
+			label2.BackColor = System.Drawing.SystemColors.Info;
+			label2.Location = new System.Drawing.Point(38, 7);
 			label2.Name = "label2";
-
-			__size = new System.Drawing.Size(208, 32);
-
-			label2.Size = __size;
-
+			label2.Size = new System.Drawing.Size(208, 32);
 			label2.TabIndex = 16;
 			label2.Text = "• Open this sample in MivaLor and start the Coverage profiler.";
-
 			//
 			// pictureBox1
 			//
-
-			__color = System.Drawing.SystemColors.Info;
-
-			pictureBox1.BackColor = __color;
+			pictureBox1.BackColor = System.Drawing.SystemColors.Info;
 			pictureBox1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle;
-
-			__point = new System.Drawing.Point(2, 1);
-
-			pictureBox1.Location = __point;
-
+			pictureBox1.Location = new System.Drawing.Point(2, 1);
 			pictureBox1.Name = "pictureBox1";
-
-			__size = new System.Drawing.Size(272, 160);
-
-			pictureBox1.Size = __size;
-
+			pictureBox1.Size = new System.Drawing.Size(272, 160);
 			pictureBox1.TabIndex = 15;
 			pictureBox1.TabStop = false;
-
 			//
 			// CloseButton
 			//
-
-			__point = new System.Drawing.Point(150, 215);
-
-			CloseButton.Location = __point;
-
+			CloseButton.Location = new System.Drawing.Point(150, 215);
 			CloseButton.Name = "CloseButton";
 			CloseButton.DialogResult = System.Windows.Forms.DialogResult.OK;
-
-			__size = new System.Drawing.Size(75, 23);
-
-			CloseButton.Size = __size;
-
+			CloseButton.Size = new System.Drawing.Size(75, 23);
 			CloseButton.TabIndex = 14;
-
 			CloseButton.Text = "Close";
 			CloseButton.Click += new System.EventHandler(this.CloseButton_Click);
-
 			//
 			// ExecuteButton
 			//
-
-			__point = new System.Drawing.Point(38, 215);
-
-			ExecuteButton.Location = __point;
-
+			ExecuteButton.Location = new System.Drawing.Point(38, 215);
 			ExecuteButton.Name = "ExecuteButton";
-
-			__size = new System.Drawing.Size(75, 23);
-
-			ExecuteButton.Size = __size;
-
+			ExecuteButton.Size = new System.Drawing.Size(75, 23);
 			ExecuteButton.TabIndex = 13;
-
 			ExecuteButton.Text = "Execute";
 			ExecuteButton.Click += new System.EventHandler(this.ExecuteButton_Click);
-
 			//
 			// numberTextBox
 			//
-
-			__point = new System.Drawing.Point(150, 175);
-
-			numberTextBox.Location = __point;
-
+			numberTextBox.Location = new System.Drawing.Point(150, 175);
 			numberTextBox.MaxLength = 9;
-
 			numberTextBox.Name = "numberTextBox";
-
-			__size = new System.Drawing.Size(72, 20);
-
-			numberTextBox.Size = __size;
-
+			numberTextBox.Size = new System.Drawing.Size(72, 20);
 			numberTextBox.TabIndex = 12;
 			numberTextBox.Text = "1";
-
 			//
 			// label1
 			//
-
-			__point = new System.Drawing.Point(38, 175);
-
-			label1.Location = __point;
-
+			label1.Location = new System.Drawing.Point(38, 175);
 			label1.Name = "label1";
-
-			__size = new System.Drawing.Size(88, 16);
-
-			label1.Size = __size;
-
+			label1.Size = new System.Drawing.Size(88, 16);
 			label1.TabIndex = 11;
 			label1.Text = "Enter a number:";
-
 			//
 			// Form1
 			//
-
-			__sizef = new System.Drawing.SizeF(6, 13);
-
-			this.AutoScaleDimensions = __sizef;
-
+			this.AutoScaleDimensions = new System.Drawing.SizeF(6, 13);
 			this.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font;
-
-			__size = new System.Drawing.Size(270, 266);
-			this.ClientSize = __size;
-
+			this.ClientSize = new System.Drawing.Size(270, 266);
 			this.Controls.Add(pictureBox3);
-
 			this.Controls.Add(pictureBox2);
-
 			this.Controls.Add(linkLabel1);
-
 			this.Controls.Add(label4);
-
 			this.Controls.Add(label3);
-
 			this.Controls.Add(label2);
-
 			this.Controls.Add(pictureBox1);
-
 			this.Controls.Add(CloseButton);
-
 			this.Controls.Add(ExecuteButton);
-
 			this.Controls.Add(numberTextBox);
-
 			this.Controls.Add(label1);
-
 			this.Name = "Form1";
-
 			this.Text = "Coverage Sample";
 			((System.ComponentModel.ISupportInitialize)(pictureBox3)).EndInit();
-
 			((System.ComponentModel.ISupportInitialize)(pictureBox2)).EndInit();
-
 			((System.ComponentModel.ISupportInitialize)(pictureBox1)).EndInit();
-
 			this.ResumeLayout(false);
-
 			this.PerformLayout();
-		} // end of method private InitializeComponent
+		}
 
 		private void ExecuteButton_Click(System.Object sender, System.EventArgs e)
 		{
 			int Number;
 			bool isNumber = int.TryParse(numberTextBox.Text, out Number);
 			int i = 0;
-			if (isNumber && Number > 0) { i = 1; }; 
+			if (isNumber && Number > 0) { i = 1; }
 			int j = 0;
-			if (isNumber && Number < 4) { j = 1; }; 
+			if (isNumber && Number < 4) { j = 1; }
 			// Both flags are 1 only for a parsed number from 1 to 3. For example, "0" clears i,
 			// "4" clears j, and "abc", empty text or a value beyond int range clear both.
 			if ((i & j) != 0)
 			{
 				System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor;
-				CoverageTest
-				(Number); // member invocation
+				CoverageTest(Number);
 				System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default;
 			} 
 			else 
 			{
 				System.Windows.Forms.MessageBox.Show("Enter number between 1 and 3","Coverage Sample");
-			} // end of if-else
+			}
 		
-		} // end of method private ExecuteButton_Click
+		}
 
 		private void CloseButton_Click(System.Object sender, System.EventArgs e)
 		{
 			this.Close();
-		} // end of method private CloseButton_Click
+		}
 
 		private void linkLabel1_LinkClicked(System.Object sender, System.Windows.Forms.LinkLabelLinkClickedEventArgs e)
 		{
@@ -476,7 +302,7 @@ namespace Coverage
 			}
 			if (regKey != null)
 				regKey.Close();
-		} // end of method private linkLabel1_LinkClicked
+		}
 
 		// Call base implementation to ensure correct disposal.
 		protected override void Dispose( System.Boolean disposing)
@@ -486,17 +312,16 @@ namespace Coverage
 				// The finally block makes sure the base form is disposed even if disposing the
 				// components throws.
 				try {
-					DisposeComponents
-					(); // member invocation
+					DisposeComponents();
 				} finally {
 					base.Dispose(true);
-				} // end of try-finally
+				}
 			}
 			else
 			{
 				base.Dispose(false);
 			}
-		} // end of method protected Dispose
+		}
 
 	}
 
