@@ -45,10 +45,7 @@ namespace References
 			}
 			get
 			{
-				TreeNode	Node;
-				
-				Node = left;
-				return Node;
+				return left;
 			}
 		}
 
@@ -61,10 +58,7 @@ namespace References
 			}
 			get
 			{
-				TreeNode	Node;
-				
-				Node = right;
-				return Node;
+				return right;
 			}
 		}
 
@@ -73,10 +67,7 @@ namespace References
 		{
 			get
 			{
-				Int32	level;
-
-				level = nodeLevel;
-				return level;
+				return nodeLevel;
 			}
 		}
 
@@ -85,10 +76,7 @@ namespace References
 		{
 			get
 			{
-				Int32	value;
-
-				value = nodeValue;
-				return value;
+				return nodeValue;
 			}
 		}
 
@@ -189,10 +177,7 @@ namespace References
 		{
 			get 
 			{
-				TreeNode	Node;
-				
-				Node = root;
-				return Node;
+				return root;
 			}
 		}
 	}

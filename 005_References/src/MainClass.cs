@@ -56,7 +56,7 @@ namespace References
 				}
 				Console.WriteLine(sb.ToString());
 				// move to right or left node
-				if (Right == true)
+				if (Right)
 					curNode = curNode.RightNode;
 				else
 					curNode = curNode.LeftNode;

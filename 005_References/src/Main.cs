@@ -46,7 +46,7 @@ namespace References
                         BitArray nBits = new BitArray(Value);
                         // Using the node values level, we create a sequence of
                         // 1's and 0's representing the binary value of the node.
-                        if ((currentNode.Level == 0))
+                        if (currentNode.Level == 0)
                             NodeValue.Append("Root");
                         else
                         {
@@ -59,7 +59,7 @@ namespace References
                             while (i >= 0)
                             {
                                 NodeValue.Append(Convert.ToInt32(nBits[i]).ToString());
-                                i += -1;
+                                i--;
                             }
                         }
 
@@ -233,21 +233,20 @@ namespace References
                         // is not less than zero and dimension another Integer
                         // that we can use to make sure we do not build too many
                         // nodes on each level of the tree.
-                        var loopTo = (int)Math.Round(level - 1d);
                         // This line creates a for loop that binds the
                         // tier number to go up to so we can make sure
                         // we do not build the tree past the level the
                         // user asks for.
-                        for (int tiers = 1, loopTo1 = loopTo; tiers <= loopTo1; tiers++)
+                        for (int tiers = 1; tiers <= level - 1; tiers++)
                         {
                             // This line creates a for loop where all we must do is
                             // set the nodes attributes equal to the current
                             // nodes tier and node numbers.
-                            var loopTo2 = (int)Math.Round(Math.Pow(2d, tiers - 1d) - 1d);
+                            var lastNode = (int)Math.Round(Math.Pow(2d, tiers - 1d) - 1d);
                             // Tier t has 2^(t-1) parents in tier t-1, numbered 0 to 2^(t-1)-1.
                             // Tiers are built in order, so every parent GetNode looks up already
                             // exists.
-                            for (int nodes = 0, loopTo3 = loopTo2; nodes <= loopTo3; nodes++)
+                            for (int nodes = 0; nodes <= lastNode; nodes++)
                             {
                                 // These lines discern the value of the node
                                 // that we will insert left and right child
@@ -280,18 +279,14 @@ namespace References
                 BitArray nBits;
                 int i;
                 var roots = Root;
-                {
-                    var withBlock = new [] { value }; 
-                    nBits = new BitArray(withBlock);
-                }
+                nBits = new BitArray(new[] { value });
 
                 checked
                 {
-                    int loopTo = Level - 1;
                     // Bit i gives the turn taken when stepping from tier i to tier i+1, reading
                     // from the least significant bit up. Level 0 runs no steps and returns the
                     // root. A level above 32 would index past the 32 bits of the int and throw.
-                    for (i = 0; i <= loopTo; i++)
+                    for (i = 0; i <= Level - 1; i++)
                     {
                         // This relies on the node existing. If a path leads past a leaf, roots
                         // becomes null and the next step throws NullReferenceException.
