@@ -150,12 +150,12 @@ namespace MixedSample
 
 		public void DoActionA() 
 		{
-			Thread.Sleep(10);
+			Thread.Sleep(millisecondsTimeout);
 		}
 
 		public void DoActionB() 
 		{
-			Thread.Sleep(10);
+			Thread.Sleep(millisecondsTimeout);
 		}
 
 		public void DoActionC() 
