@@ -236,8 +236,8 @@ namespace Cycles
 				{
 					// Even slots hold the sine and odd slots the cosine of one angle, which runs
 					// from 0 to just under 2 × kPi.
-					data[i] = (System.ValueType)System.Math.Sin(i * kPi / j);
-					data[i + 1] = (System.ValueType)System.Math.Cos(i * kPi / j);
+					data[i] = System.Math.Sin(i * kPi / j);
+					data[i + 1] = System.Math.Cos(i * kPi / j);
 				}
 			}
 			
